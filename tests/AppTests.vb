@@ -1,6 +1,6 @@
 Public Class AppTests
     <Fact>
-    Public Sub SecondStartBringsBackFirstInstanceWhoseMainFormEndsIt()
+    Public Sub SecondStartHandsOverAndClosingForm1EndsTheProgram()
         Dim second As Process = Nothing
         Dim form1 = Global.My.MyProject.Forms.Form1
         AddHandler form1.Shown, Sub()
